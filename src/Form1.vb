@@ -83,7 +83,8 @@ Public Class Form1
         Dim outby As Int64
 
         outby = OutLength
-        ProgressBar1.Maximum = outby
+        ' The bar steps once per 16-bit sample, so its Maximum counts samples.
+        ProgressBar1.Maximum = outby / 2
 
 
         ' The timestamp plus the run counter names the file. CreateNew below throws if the name
@@ -103,8 +104,8 @@ Public Class Form1
         ' Wave format:
         ' Positions 1-4  "RIFF"
         Dim RiffChunk As Integer = 1179011410
-        ' Position 5-9: length of PCM data+36 INT32
-        Dim LenPCMPlusX As Integer = OutLength + 36
+        ' Position 5-9: length of PCM data+36 UINT32
+        Dim LenPCMPlusX As UInteger = OutLength + 36
         ' Position 10-13 :"WAVE"
         Dim WaveString As Integer = 1163280727
         ' Position 14-17  "fmt " (with space)
@@ -121,8 +122,8 @@ Public Class Form1
         Dim BlockAlign As Integer = 4 + 16 * 2 ^ 16
         ' Position 38-41 : "data" characters
         Dim DataFX As Integer = 1635017060
-        ' Postion 42-45 : data part also on INT32 2 channels, 16 bit each = 4 bytes. 44100 per second
-        Dim DataLen As Integer = OutLength
+        ' Postion 42-45 : data part also on UINT32 2 channels, 16 bit each = 4 bytes. 44100 per second
+        Dim DataLen As UInteger = OutLength
 
         Dim fs As New IO.FileStream(fn, IO.FileMode.CreateNew, IO.FileAccess.Write)
         Dim w As New IO.BinaryWriter(fs)
@@ -142,7 +143,7 @@ Public Class Form1
 
         '-- Prepare all the WAV files
 
-        Dim ondisk As Integer = 0, fileno As Long
+        Dim ondisk As Int64 = 0, fileno As Long
         Dim col As Int16
         Dim col2 As Int16
 
@@ -259,6 +260,7 @@ Public Class Form1
                     End If
 
                     w.Write(col)
+                    ondisk = ondisk + 2
                     ProgressBar1.Increment(1)
 
                     If ondisk > outby Then GoTo WriteDone

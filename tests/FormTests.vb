@@ -81,4 +81,58 @@ Public Class FormTests
             Assert.Single(Directory.GetFiles(out, "*.wav"))
         End Using
     End Sub
+    <Fact>
+    Public Sub GoWritesAWavOfTheAskedLength()
+        WriteWav("a.wav", 3, 1000) : WriteWav("b.wav", 2.5, 3000)
+        Using f = ShownForm()
+            Dim made = Go(f, "1", "2.00", "1.00")
+            Assert.EndsWith("_0.wav", Assert.Single(made))
+            Using r As New BinaryReader(File.OpenRead(made(0)))
+                Assert.Equal("RIFF", r.ReadChars(4)) : Assert.Equal(10584036, r.ReadInt32()) : Assert.Equal("WAVEfmt ", r.ReadChars(8))
+                Assert.Equal(16, r.ReadInt32()) : Assert.Equal(1S, r.ReadInt16()) : Assert.Equal(2S, r.ReadInt16())
+                Assert.Equal(44100, r.ReadInt32()) : Assert.Equal(176400, r.ReadInt32()) : Assert.Equal(4S, r.ReadInt16())
+                Assert.Equal(16S, r.ReadInt16()) : Assert.Equal("data", r.ReadChars(4)) : Assert.Equal(10584000, r.ReadInt32())
+                Assert.InRange(r.BaseStream.Length, 44 + 10584000, 44 + 10584002)
+            End Using
+            Assert.EndsWith("---DONE---", f.Controls("Label9").Text)
+            Assert.EndsWith("_1.wav", Assert.Single(Go(f, "1", "2.00", "1.00")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GoRefusesWrongFieldsAndAnEmptyFolder()
+        Using f = ShownForm()
+            Assert.Empty(Go(f, "1", "2.00", "1.00"))
+        End Using
+        WriteWav("a.wav", 1.5, 1000)
+        Using f = ShownForm()
+            Assert.Empty(Go(f, "0", "2.00", "1.00"))
+            Assert.Equal("Invalid Length .. should be between 1 - 377!", f.Controls("Label11").Text)
+            Assert.Empty(Go(f, "1", "1.00", "2.00"))
+            Assert.Equal("Maximum Wave chunk is smaller than", f.Controls("Label12").Text)
+            Assert.Equal("Minimum Wave Chunk Size!", f.Controls("Label13").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SmoothJoinsRampBetweenChunks()
+        WriteWav("a.wav", 1.5, 1000) : WriteWav("b.wav", 1.5, 3000)
+        Using f = ShownForm()
+            For Each smooth In {False, True}
+                CType(f.Controls("CheckBox1"), CheckBox).Checked = smooth
+                Dim made = Go(f, "1", "1.00", "1.00")(0)
+                Dim bytes = File.ReadAllBytes(made)
+                File.Delete(made)
+                Dim ramped As Boolean = False
+                For i As Integer = 44 To bytes.Length - 2 Step 2
+                    Dim sample = BitConverter.ToInt16(bytes, i)
+                    If sample <> 1000 And sample <> 3000 Then
+                        Assert.True(smooth, "unsmoothed sample " & sample)
+                        ramped = ramped Or (sample > 1000 And sample < 3000)
+                    End If
+                Next
+                Assert.Equal(smooth, ramped)
+            Next
+        End Using
+    End Sub
 End Class
