@@ -81,6 +81,7 @@ Public Class FormTests
             Assert.Single(Directory.GetFiles(out, "*.wav"))
         End Using
     End Sub
+
     <Fact>
     Public Sub GoWritesAWavOfTheAskedLength()
         WriteWav("a.wav", 3, 1000) : WriteWav("b.wav", 2.5, 3000)
