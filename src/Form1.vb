@@ -169,27 +169,27 @@ Public Class Form1
 
             If MinLen64 = MaxLen64 Then bl = MinLen64 Else bl = GetRandomNumber(MinLen64, MaxLen64)
 
-            ' The chunk value is in hundredths times 441. The read loop steps 4 bytes per stereo
-            ' frame, so 1.00 gives 100 * 441 = 44100, read as 11025 frames.
+            ' The chunk value is in hundredths times 441, in frames: 1.00 gives 100 * 441 = 44100
+            ' frames, one second.
             bl = bl * 441
 
             Dim fs2 As New IO.FileStream(Num, IO.FileMode.Open, IO.FileAccess.Read)
             Dim r As New IO.BinaryReader(fs2)
             Dim bc As Integer = r.BaseStream.Length
             ' bc / 2 counts 16-bit samples. The start is at least 40 samples in and 88200 samples
-            ' before the end, then doubled to a byte offset. Shorter files are read from byte 0,
-            ' header included.
+            ' before the end, then rounded down to a whole 4-byte frame as a byte offset. Shorter
+            ' files are read from byte 0, header included.
             Dim wavesize As Integer = bc / 2
             Dim randstart As Integer = 0
             If wavesize - 88200 > 40 Then
                 randstart = GetRandomNumber(40, wavesize - 88200)
-                randstart = randstart * 2
+                randstart = (randstart \ 2) * 4
                 r.BaseStream.Seek(randstart, IO.SeekOrigin.Begin)
             End If
-            ' Any exception, such as reaching the end of the source file, ends this chunk silently
-            ' and moves on to another file.
+            ' Reaching the end of the source file ends this chunk silently and moves on to another
+            ' file.
             Try
-                For cnyt As Long = 1 To bl Step 4
+                For cnyt As Long = 1 To bl Step 1
 
                     col = r.ReadInt16
                     col2 = r.ReadInt16
@@ -234,14 +234,14 @@ Public Class Form1
                         For y As Integer = 0 To 99
                             If pl = True Then
                                 ' This keeps the ramped sample inside the Int16 range.
-                                If col + jumpleft > 32768 Then col = 32767 Else col = col + jumpleft
+                                If col + jumpleft > 32767 Then col = 32767 Else col = col + jumpleft
                             Else
-                                If col - jumpleft < -32768 - 1 Then col = -32768 Else col = col - jumpleft
+                                If col - jumpleft < -32768 Then col = -32768 Else col = col - jumpleft
                             End If
                             If pr = True Then
-                                If col2 + jumpright > 32768 Then col2 = 32767 Else col2 = col2 + jumpright
+                                If col2 + jumpright > 32767 Then col2 = 32767 Else col2 = col2 + jumpright
                             Else
-                                If col2 - jumpright < -32768 - 1 Then col2 = -32768 Else col2 = col2 - jumpright
+                                If col2 - jumpright < -32768 Then col2 = -32768 Else col2 = col2 - jumpright
                             End If
                             w.Write(col)
                             ondisk = ondisk + 2
@@ -275,11 +275,12 @@ Public Class Form1
 
                 Next
 
-            Catch ex As Exception
+            Catch ex As IO.EndOfStreamException
 
+            Finally
+                ' Closing the reader also closes fs2; this runs too when the output fills up mid-chunk.
+                r.Close()
             End Try
-            ' Closing the reader also closes fs2.
-            r.Close()
             If ondisk >= outby Then Exit For
 
         Next

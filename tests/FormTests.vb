@@ -124,9 +124,14 @@ Public Class FormTests
                 Dim made = Go(f, "1", "1.00", "1.00")(0)
                 Dim bytes = File.ReadAllBytes(made)
                 File.Delete(made)
-                Dim ramped As Boolean = False
+                Dim ramped As Boolean = False, run As Integer = 0
                 For i As Integer = 44 To bytes.Length - 2 Step 2
                     Dim sample = BitConverter.ToInt16(bytes, i)
+                    ' Unsmoothed, each run of one source's value is made of whole 1.00 s chunks.
+                    If i > 44 AndAlso sample <> BitConverter.ToInt16(bytes, i - 2) Then
+                        Assert.True(smooth Or run Mod 88200 = 0, "chunk of " & run & " samples") : run = 0
+                    End If
+                    run += 1
                     If sample <> 1000 And sample <> 3000 Then
                         Assert.True(smooth, "unsmoothed sample " & sample)
                         ramped = ramped Or (sample > 1000 And sample < 3000)
