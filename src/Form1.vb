@@ -1,7 +1,7 @@
 Public Class Form1
     Dim df As String
     Dim cnt As Integer
-    Dim dirs() As String
+    Dim wavs() As String
     Dim fc As Integer
     ''' <summary>
     ''' Ticks are reduced modulo Int32.MaxValue so the seed fits the Integer parameter of Random.
@@ -10,19 +10,19 @@ Public Class Form1
 
     Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' The trailing backslash lets file names be appended directly to df.
-        Dim a As String = My.Computer.FileSystem.CurrentDirectory & "\"
-        dirs = System.IO.Directory.GetFiles(a, "*.wav")
-        fc = dirs.Length
+        Dim folder As String = My.Computer.FileSystem.CurrentDirectory & "\"
+        wavs = System.IO.Directory.GetFiles(folder, "*.wav")
+        fc = wavs.Length
         If fc > 0 Then
             Label8.ForeColor = Color.Gray
         Else
             Label8.ForeColor = Color.Red
         End If
-        Label8.Text = "Source Folder -> " & Microsoft.VisualBasic.Left(a, 10) & "...." & Microsoft.VisualBasic.Right(a, 30) & "    ... There are " & fc & " .Wavs here!"
-        Label9.Text = "Output Folder -> " & Microsoft.VisualBasic.Left(a, 10) & "...." & Microsoft.VisualBasic.Right(a, 30)
-        df = a
-        dirs = System.IO.Directory.GetFiles(a, "*.wav")
-        fc = dirs.Length
+        Label8.Text = "Source Folder -> " & Microsoft.VisualBasic.Left(folder, 10) & "...." & Microsoft.VisualBasic.Right(folder, 30) & "    ... There are " & fc & " .Wavs here!"
+        Label9.Text = "Output Folder -> " & Microsoft.VisualBasic.Left(folder, 10) & "...." & Microsoft.VisualBasic.Right(folder, 30)
+        df = folder
+        wavs = System.IO.Directory.GetFiles(folder, "*.wav")
+        fc = wavs.Length
     End Sub
 
 
@@ -48,7 +48,7 @@ Public Class Form1
         If fc = 0 Then Exit Sub
         Label11.Text = "" : Label12.Text = "" : Label13.Text = ""
 
-        Dim OutLength As Int64, FrLen64 As Int64 = Val(TextBox1.Text)
+        Dim OutLength As Int64, OutMinutes As Int64 = Val(TextBox1.Text)
 
         Dim MaxLen As Single = Val(TextBox2.Text), MaxLen64 As Int64
         ' Seconds become hundredths, so 30.00 becomes 3000.
@@ -58,7 +58,7 @@ Public Class Form1
         MinLen64 = MinLen * 100
 
 
-        If FrLen64 < 1 Or FrLen64 > 377 Then
+        If OutMinutes < 1 Or OutMinutes > 377 Then
             Label11.Text = "Invalid Length .. should be between 1 - 377!" : TextBox1.Focus() : Exit Sub
         End If
 
@@ -79,7 +79,7 @@ Public Class Form1
 
 
         ' Bytes per minute at 44100 frames of 4 bytes; 5 minutes gives 52,920,000 bytes.
-        OutLength = FrLen64 * 10584000 ' 44100 * 60 * 4
+        OutLength = OutMinutes * 10584000 ' 44100 * 60 * 4
         Dim outby As Int64
 
         outby = OutLength
@@ -143,20 +143,20 @@ Public Class Form1
 
         '-- Prepare all the WAV files
 
-        Dim ondisk As Int64 = 0, fileno As Long
+        Dim ondisk As Int64 = 0, chunk As Long
         Dim col As Int16
         Dim col2 As Int16
 
         ' outby is only an upper bound; the loop really ends through the ondisk checks.
-        For fileno = 1 To outby Step 1
+        For chunk = 1 To outby Step 1
 
 
-            Dim X As Integer, Num As String
+            Dim X As Integer, wav As String
 
             X = GetRandomNumber(0, fc - 1)
-            Num = dirs(X)
+            wav = wavs(X)
 
-            Label14.Text = "Using ...-> " & Microsoft.VisualBasic.Left(Num, 10) & "...." & Microsoft.VisualBasic.Right(Num, 40)
+            Label14.Text = "Using ...-> " & Microsoft.VisualBasic.Left(wav, 10) & "...." & Microsoft.VisualBasic.Right(wav, 40)
 
             Dim UseTransition As Boolean = True
 
@@ -173,7 +173,7 @@ Public Class Form1
             ' frames, one second.
             bl = bl * 441
 
-            Dim fs2 As New IO.FileStream(Num, IO.FileMode.Open, IO.FileAccess.Read)
+            Dim fs2 As New IO.FileStream(wav, IO.FileMode.Open, IO.FileAccess.Read)
             Dim r As New IO.BinaryReader(fs2)
             Dim bc As Integer = r.BaseStream.Length
             ' bc / 2 counts 16-bit samples. The start is at least 40 samples in and 88200 samples
@@ -189,7 +189,7 @@ Public Class Form1
             ' Reaching the end of the source file ends this chunk silently and moves on to another
             ' file.
             Try
-                For cnyt As Long = 1 To bl Step 1
+                For frame As Long = 1 To bl Step 1
 
                     col = r.ReadInt16
                     col2 = r.ReadInt16
@@ -200,30 +200,30 @@ Public Class Form1
 
                         Dim pl As Boolean = True
                         Dim pr As Boolean = True
-                        Dim lastll As Int16 = col
-                        Dim lastrr As Int16 = col2
+                        Dim firstl As Int16 = col
+                        Dim firstr As Int16 = col2
                         Dim jumpleft As Integer
                         Dim jumpright As Integer
 
-                        If lastl > lastll Then
+                        If lastl > firstl Then
                             pl = False
                             ' The +32768 offsets cancel; jump is one hundredth of the gap. For
                             ' last 1000 and new 3000, jump is 20 and the ramp runs 1020 to 3000.
-                            jumpleft = lastl + 32768 - (lastll + 32768)
+                            jumpleft = lastl + 32768 - (firstl + 32768)
                             jumpleft = jumpleft / 100
                             jumpleft = Math.Abs(jumpleft)
                         Else
-                            jumpleft = lastll + 32768 - (lastl + 32768)
+                            jumpleft = firstl + 32768 - (lastl + 32768)
                             jumpleft = jumpleft / 100
                             jumpleft = Math.Abs(jumpleft)
                         End If
-                        If lastr > lastrr Then
+                        If lastr > firstr Then
                             pr = False
-                            jumpright = lastr + 32768 - (lastrr + 32768)
+                            jumpright = lastr + 32768 - (firstr + 32768)
                             jumpright = jumpright / 100
                             jumpright = Math.Abs(jumpright)
                         Else
-                            jumpright = lastrr + 32768 - (lastr + 32768)
+                            jumpright = firstr + 32768 - (lastr + 32768)
                             jumpright = jumpright / 100
                             jumpright = Math.Abs(jumpright)
                         End If
