@@ -48,7 +48,7 @@ Public Class Form1
         If fc = 0 Then Exit Sub
         Label11.Text = "" : Label12.Text = "" : Label13.Text = ""
 
-        Dim OutLength As Int64, OutMinutes As Int64 = Val(TextBox1.Text)
+        Dim outby As Int64, OutMinutes As Int64 = Val(TextBox1.Text)
 
         Dim MaxLen As Single = Val(TextBox2.Text), MaxLen64 As Int64
         ' Seconds become hundredths, so 30.00 becomes 3000.
@@ -79,10 +79,7 @@ Public Class Form1
 
 
         ' Bytes per minute at 44100 frames of 4 bytes; 5 minutes gives 52,920,000 bytes.
-        OutLength = OutMinutes * 10584000 ' 44100 * 60 * 4
-        Dim outby As Int64
-
-        outby = OutLength
+        outby = OutMinutes * 10584000 ' 44100 * 60 * 4
         ' The bar steps once per 16-bit sample, so its Maximum counts samples.
         ProgressBar1.Maximum = outby / 2
 
@@ -105,7 +102,7 @@ Public Class Form1
         ' Positions 1-4  "RIFF"
         Dim RiffChunk As Integer = 1179011410
         ' Position 5-9: length of PCM data+36 UINT32
-        Dim LenPCMPlusX As UInteger = OutLength + 36
+        Dim LenPCMPlusX As UInteger = outby + 36
         ' Position 10-13 :"WAVE"
         Dim WaveString As Integer = 1163280727
         ' Position 14-17  "fmt " (with space)
@@ -123,7 +120,7 @@ Public Class Form1
         ' Position 38-41 : "data" characters
         Dim DataFX As Integer = 1635017060
         ' Postion 42-45 : data part also on UINT32 2 channels, 16 bit each = 4 bytes. 44100 per second
-        Dim DataLen As UInteger = OutLength
+        Dim DataLen As UInteger = outby
 
         Dim fs As New IO.FileStream(fn, IO.FileMode.CreateNew, IO.FileAccess.Write)
         Dim w As New IO.BinaryWriter(fs)
